@@ -107,7 +107,7 @@ Public Class AsynchronousPrintDlg
     Private Sub AsynchronousPrintDlg_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Dim rc As Integer
-            rc = AxOPOSPOSPrinter1.Open("Unit1")
+            rc = AxOPOSPOSPrinter1.Open(MainDlg.strLDN)
             If (rc <> 0) Then
                 Button1.Enabled = False
                 MessageBox.Show("Open failed", "START", MessageBoxButtons.OK)

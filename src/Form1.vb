@@ -6,7 +6,7 @@ Partial Public Class Form1
 
     <STAThread()>
     Public Shared Sub Main()
-        Application.Run(My.Forms.Form1)
+        Application.Run(Form1)
     End Sub
 
     Public Sub New()

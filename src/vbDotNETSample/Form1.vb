@@ -1,3 +1,4 @@
+Namespace Global.vbDotNETSample
 Public Class Form1
 
     ''' <summary>
@@ -297,3 +298,4 @@ Public Class Form1
         Cam.PTCommand(CameraControlLib.PTCommand.ptr_stop)
     End Sub
 End Class
+End Namespace
