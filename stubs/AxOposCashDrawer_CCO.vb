@@ -15,7 +15,7 @@ Namespace AxOposCashDrawer_CCO
         End Sub
 
         Public Function OpenDrawer() As Integer
-            If Ready() <> 0 Then Return Done(Ready())
+            If Ready() <> 0 Then Return ResultCode
             drawerOpen = True
             Write("drawer opened" & vbLf)
             Return Done(0)
@@ -26,7 +26,7 @@ Namespace AxOposCashDrawer_CCO
         ''' for beepDuration ms every beepDuration + beepDelay ms.
         ''' </summary>
         Public Function WaitForDrawerClose(beepTimeout As Integer, beepFrequency As Integer, beepDuration As Integer, beepDelay As Integer) As Integer
-            If Ready() <> 0 Then Return Done(Ready())
+            If Ready() <> 0 Then Return ResultCode
             If Not drawerOpen Then Return Done(0)
             Threading.Thread.Sleep(openMilliseconds)
             For beepAt As Integer = beepTimeout To openMilliseconds - 1 Step beepDuration + beepDelay

@@ -71,7 +71,7 @@ Namespace AxOposPOSPrinter_CCO
         End Sub
 
         Public Function TransactionPrint(station As Integer, control As Integer) As Integer
-            If Ready() <> 0 Then Return Done(Ready())
+            If Ready() <> 0 Then Return ResultCode
             If control = 11 Then
                 inTransaction = True
                 transaction.Clear()
@@ -82,12 +82,12 @@ Namespace AxOposPOSPrinter_CCO
         End Function
 
         Public Function PrintNormal(station As Integer, data As String) As Integer
-            If Ready() <> 0 Then Return Done(Ready())
+            If Ready() <> 0 Then Return ResultCode
             Return Output(Render(data))
         End Function
 
         Public Function PrintBarCode(station As Integer, data As String, symbology As Integer, height As Integer, width As Integer, alignment As Integer, textPosition As Integer) As Integer
-            If Ready() <> 0 Then Return Done(Ready())
+            If Ready() <> 0 Then Return ResultCode
             If String.IsNullOrEmpty(data) OrElse Not Symbologies.ContainsKey(symbology) Then Return Done(106)
             Dim text As String = "[" & Symbologies(symbology) & " " & data & "]" & vbLf
             ' -13: the data printed as text below the bar code
@@ -96,21 +96,21 @@ Namespace AxOposPOSPrinter_CCO
         End Function
 
         Public Function SetBitmap(bitmapNumber As Integer, station As Integer, fileName As String, width As Integer, alignment As Integer) As Integer
-            If Ready() <> 0 Then Return Done(Ready())
+            If Ready() <> 0 Then Return ResultCode
             Dim text As String = Nothing
             If Done(ReadBitmap(fileName, width, text)) = 0 Then bitmaps(bitmapNumber) = text
             Return ResultCode
         End Function
 
         Public Function PrintBitmap(station As Integer, fileName As String, width As Integer, alignment As Integer) As Integer
-            If Ready() <> 0 Then Return Done(Ready())
+            If Ready() <> 0 Then Return ResultCode
             Dim text As String = Nothing
             If Done(ReadBitmap(fileName, width, text)) <> 0 Then Return ResultCode
             Return Output(text & vbLf)
         End Function
 
         Public Function PrintMemoryBitmap(station As Integer, data As String, type As Integer, width As Integer, alignment As Integer) As Integer
-            If Ready() <> 0 Then Return Done(Ready())
+            If Ready() <> 0 Then Return ResultCode
             Dim text As String = Nothing
             If Done(BitmapText(Function() Decode(data), width, text)) <> 0 Then Return ResultCode
             Return Output(text & vbLf)

@@ -94,12 +94,12 @@ Namespace OposStandIn
             Return Done(0)
         End Function
 
-        ''' <summary>0 when the device may take output, else the code that stops it.</summary>
+        ''' <summary>0 when the device may take output, else the code that stops it; either is the result.</summary>
         Protected Function Ready() As Integer
-            If deviceName Is Nothing Then Return 101
-            If Not isClaimed Then Return 103
-            If Not isEnabled Then Return 105
-            Return 0
+            If deviceName Is Nothing Then Return Done(101)
+            If Not isClaimed Then Return Done(103)
+            If Not isEnabled Then Return Done(105)
+            Return Done(0)
         End Function
 
         Protected Sub Write(text As String)

@@ -28,7 +28,8 @@ Friend Module Ui
             Environment.SetEnvironmentVariable(name, Nothing)
         Next
         For Each setting As String In settings
-            Environment.SetEnvironmentVariable(setting.Split("="c)(0), setting.Split("="c)(1))
+            Dim pair As String() = setting.Split("="c)
+            Environment.SetEnvironmentVariable(pair(0), pair(1))
         Next
         output = Path.GetTempFileName()
         File.Delete(output)
