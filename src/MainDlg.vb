@@ -32,36 +32,43 @@ Partial Public Class MainDlg
         ' close, so only one dialog holds it at a time.
         Dim dlg As New TransactionPrintDlg
         dlg.ShowDialog()     'PrintCommand Sample Dialog
+        dlg.Dispose()
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim dlg As New PrintBarCodeDlg
         dlg.ShowDialog()     'PrintBarCode Sample Dialog
+        dlg.Dispose()
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim dlg As New PrintBitmapDlg
         dlg.ShowDialog()     'PrintBitmap Sample Dialog
+        dlg.Dispose()
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim dlg As New AsynchronousPrintDlg
         dlg.ShowDialog()     'AsyncModeSample Dialog
+        dlg.Dispose()
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Dim dlg As New Print2DBarCodeDlg
         dlg.ShowDialog()     'Print2DBarCodeSample Dialog
+        dlg.Dispose()
     End Sub
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         Dim dlg As New PrintNVLogoDlg
         dlg.ShowDialog()
+        dlg.Dispose()
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Dim dlg As New OpenCashDrawerDlg
         dlg.ShowDialog()     'CashDrawerOpenSample Dialog
+        dlg.Dispose()
     End Sub
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click

@@ -63,13 +63,13 @@ Partial Public Class Print2DBarCodeDlg
 
             pos.PrintNormal(2, "QRCODE Cell Width=3" + vbCrLf)
             ' Symbology 204 is QR Code; the fifth argument is the cell width named in the caption.
-            pos.PrintBarCode(2, "QRCode Test Left Alignment", 204, 0, 3, -2, -11)
+            pos.PrintBarCode(2, "QRCode Test Left Alignment", 204, 0, 3, -1, -11)
 
             pos.PrintNormal(2, "QRCODE Cell Width=4" + vbCrLf)
             pos.PrintBarCode(2, "QRCode Test Center Alignment", 204, 0, 4, -2, -11)
 
             pos.PrintNormal(2, "QRCODE Cell Width=5" + vbCrLf)
-            pos.PrintBarCode(2, "QRCode Test Right Alignment", 204, 0, 5, -2, -11)
+            pos.PrintBarCode(2, "QRCode Test Right Alignment", 204, 0, 5, -3, -11)
 
         End If
 
@@ -95,6 +95,7 @@ Partial Public Class Print2DBarCodeDlg
         Try
             If (AxOPOSPOSPrinter1.Open(MainDlg.strLDN) <> 0) Then
                 Button1.Enabled = False
+                Button2.Enabled = False
                 MessageBox.Show("This device(" + MainDlg.strLDN + ") has not been registered, or cannot use.")
                 Return
             End If
@@ -102,6 +103,7 @@ Partial Public Class Print2DBarCodeDlg
             If (AxOPOSPOSPrinter1.ClaimDevice(1000) <> 0) Then
                 AxOPOSPOSPrinter1.Close()
                 Button1.Enabled = False
+                Button2.Enabled = False
                 MessageBox.Show("ClaimDevice failed", "START", MessageBoxButtons.OK)
                 Return
             End If
@@ -113,6 +115,7 @@ Partial Public Class Print2DBarCodeDlg
             AxOPOSPOSPrinter1.SetBitmap(1, 2, ".\\Logo.bmp", -11, -2)
         Catch ex As Exception
             Button1.Enabled = False
+            Button2.Enabled = False
             MessageBox.Show("Start OPOS ERROR : " + ex.ToString(), "START", MessageBoxButtons.OK)
         End Try
     End Sub

@@ -58,7 +58,7 @@ Public Class PrintBarCodeDlg
 
         ' print BarCode of Code 128-C standard
         AxOPOSPOSPrinter1.PrintNormal(2, "Code 128 C-Type" & vbCrLf)
-        AxOPOSPOSPrinter1.PrintBarCode(2, "{C12345", 110, 40, AxOPOSPOSPrinter1.RecLineWidth, -2, -13)
+        AxOPOSPOSPrinter1.PrintBarCode(2, "{C123456", 110, 40, AxOPOSPOSPrinter1.RecLineWidth, -2, -13)
         'PTR_S_RECEIPT was set with value '2' , PTR_BCS_Code128 was set with 'Code 128'
         'PTR_BC_CENTER was set with value '-2' , PTR_BC_TEXT_BELOW was set with 'Below'
 

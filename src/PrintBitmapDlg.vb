@@ -158,6 +158,7 @@ Public Class PrintBitmapDlg
                 Dim i As Image = Image.FromFile(fp)
 
                 Dim b As Byte() = CType(ImgToStr.ConvertTo(i, GetType(Byte())), Byte())
+                i.Dispose()
 
                 Dim s As New System.Text.StringBuilder()
 

@@ -56,6 +56,7 @@ Partial Public Class PrintNVLogo
         '
         'cboNum
         '
+        Me.cboNum.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboNum.Location = New System.Drawing.Point(100, 20)
         Me.cboNum.Name = "cboNum"
         Me.cboNum.Size = New System.Drawing.Size(64, 20)
@@ -64,6 +65,7 @@ Partial Public Class PrintNVLogo
         '
         'cboQuality
         '
+        Me.cboQuality.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboQuality.Location = New System.Drawing.Point(248, 20)
         Me.cboQuality.Name = "cboQuality"
         Me.cboQuality.Size = New System.Drawing.Size(176, 20)

@@ -47,11 +47,13 @@ Partial Class PrintNVLogoDlg
         Me.Label2.Size = New System.Drawing.Size(56, 16)
         Me.Label2.TabIndex = 6
         Me.Label2.Text = "Quality : "
+        Me.ComboBox1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox1.Location = New System.Drawing.Point(66, 30)
         Me.ComboBox1.Name = "ComboBox1"
         Me.ComboBox1.Size = New System.Drawing.Size(64, 20)
         Me.ComboBox1.TabIndex = 7
         Me.ComboBox1.Text = "ComboBox1"
+        Me.ComboBox2.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox2.Location = New System.Drawing.Point(200, 30)
         Me.ComboBox2.Name = "ComboBox2"
         Me.ComboBox2.Size = New System.Drawing.Size(168, 20)

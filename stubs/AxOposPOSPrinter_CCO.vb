@@ -89,6 +89,8 @@ Namespace AxOposPOSPrinter_CCO
         Public Function PrintBarCode(station As Integer, data As String, symbology As Integer, height As Integer, width As Integer, alignment As Integer, textPosition As Integer) As Integer
             If Ready() <> 0 Then Return ResultCode
             If String.IsNullOrEmpty(data) OrElse Not Symbologies.ContainsKey(symbology) Then Return Done(106)
+            ' Code 128 code set C encodes digits in pairs
+            If symbology = 110 AndAlso data.StartsWith("{C") AndAlso Not Regex.IsMatch(data.Substring(2), "^(\d\d)+$") Then Return Done(106)
             Dim text As String = "[" & Symbologies(symbology) & " " & data & "]" & vbLf
             ' -13: the data printed as text below the bar code
             If textPosition = -13 Then text &= data & vbLf

@@ -50,7 +50,7 @@ Public Class CameraTests
                 Assert.Contains("Host: 127.0.0.1:8080" & vbCrLf & "Video: MJPEG 640 x 480, receiving" & vbCrLf & "Audio in: on, audio out: on", playing)
                 Click(form, "Button2")
                 Check(form, "chkTalk", False)
-                Assert.Contains("stopped" & vbCrLf & "Audio in: off, audio out: on", Config(form))
+                Assert.Contains("stopped" & vbCrLf & "Audio in: off, audio out: off", Config(form))
             End Sub)
     End Sub
 

@@ -47,7 +47,7 @@ Public Class MainDlgTests
                 Dim receipt As String = Printed()
                 Assert.StartsWith("Code 39" & vbLf & "[Code 39 012378901]" & vbLf & "012378901" & vbLf & "Code93" & vbLf & "[Code 93 0123765]", receipt)
                 Assert.Contains("[ITF 098721]" & vbLf, receipt)
-                Assert.Contains("[Code 128 {C12345]" & vbLf, receipt)
+                Assert.Contains("[Code 128 {C123456]" & vbLf, receipt)
                 Assert.EndsWith("[Codabar A102456A]" & vbLf & "A102456A" & vbLf & Cut, receipt)
             End Sub)
     End Sub

@@ -64,6 +64,50 @@ Public Class OtherScreensTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub CashDrawerDlgThatCannotOpenOrClaimTheDrawerSaysSoAndClosesCleanly()
+        Run(Sub()
+                Dim dlg As New VB.NET_Sample.CashDrawerDlg
+                dlg.Show()
+                Assert.False(Find(dlg, "Button1").Enabled)
+                dlg.Close()
+                Assert.Single(Messages)
+            End Sub, "OPOS_DEVICES=Kitchen")
+        Run(Sub()
+                MainDlg()
+                Dim holder As New VB.NET_Sample.OpenCashDrawerDlg
+                holder.Show()
+                Dim dlg As New VB.NET_Sample.CashDrawerDlg
+                dlg.Show()
+                Assert.False(Find(dlg, "Button1").Enabled)
+                dlg.Close()
+                holder.Close()
+                dlg = New VB.NET_Sample.CashDrawerDlg
+                dlg.Show()
+                Click(dlg, "Button1")
+                Assert.Equal("drawer opened" & vbLf & "drawer closed" & vbLf, Printed())
+                Assert.Single(Messages)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CashDrawerDlgReportsADrawerThatFailsToOpenAndCanTryAgain()
+        Run(Sub()
+                Dim dlg As New VB.NET_Sample.CashDrawerDlg
+                dlg.Show()
+                ' The drawer stops taking commands, as one gone offline does.
+                Dim drawer As Object = dlg.GetType().GetField("cashdrawer", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg)
+                drawer.DeviceEnabled = False
+                Click(dlg, "Button1")
+                Assert.Single(Messages)
+                Assert.True(Find(dlg, "Button1").Enabled)
+                drawer.DeviceEnabled = True
+                Click(dlg, "Button1")
+                Assert.Equal("drawer opened" & vbLf & "drawer closed" & vbLf, Printed())
+                dlg.Close()
+            End Sub)
+    End Sub
+
     ''' <summary>The authentication form, user ID and PIN typed, one click made.</summary>
     Private Shared Function SignIn(userID As String, pin As String) As Form
         File.Delete("test_auth.txt")

@@ -57,6 +57,7 @@ Public Class Form1
 
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        Cam.StopTransmitAudio()
         Cam.StopReceiveAudio()
         Cam.StopReceiveVideo()
         ' Clearing the flag makes Listen, Talk and Start Record do nothing until Play is pressed
