@@ -114,7 +114,7 @@ Public Class PrintNVLogoDlg
             ' Open device
             If 0 <> AxOPOSPOSPrinter1.Open(MainDlg.strLDN) Then
                 ' Keeps the print handler from running against a printer that was never opened.
-                Button1.Enabled = (0 = 1)
+                Button1.Enabled = False
                 MessageBox.Show("This device(" + MainDlg.strLDN + ") has not been registered, or cannot use.")
                 Return
             End If
@@ -124,15 +124,15 @@ Public Class PrintNVLogoDlg
                 ' Closes the opened device so a failed claim does not leave it open; the claim
                 ' waits up to 1000 ms.
                 AxOPOSPOSPrinter1.Close()
-                Button1.Enabled = (0 = 1)
+                Button1.Enabled = False
                 MessageBox.Show("ClaimDevice failed", "START", MessageBoxButtons.OK)
                 Return
             End If
 
             ' Enable device
-            AxOPOSPOSPrinter1.DeviceEnabled = (1 = 1)
+            AxOPOSPOSPrinter1.DeviceEnabled = True
         Catch objException As System.Exception
-            Button1.Enabled = (0 = 1)
+            Button1.Enabled = False
             MessageBox.Show("Start OPOS ERROR : " + objException.ToString(), "START", MessageBoxButtons.OK)
         End Try
     End Sub
@@ -142,7 +142,7 @@ Public Class PrintNVLogoDlg
     ''' </summary>
     Private Sub PrintNVLogoDlg_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         ' Disable device
-        AxOPOSPOSPrinter1.DeviceEnabled = (0 = 1)
+        AxOPOSPOSPrinter1.DeviceEnabled = False
 
         ' Release device
         AxOPOSPOSPrinter1.ReleaseDevice()
