@@ -88,10 +88,10 @@ Partial Public Class Form1
 
             authenticate.sSessionKey = Mid(TextBoxReturn.Text, 12)
 
-        ElseIf CStr(TextBoxReturn.Text) = "OK,AUTHOK" Then
+        ElseIf TextBoxReturn.Text = "OK,AUTHOK" Then
             ' User successfully authenticated (using one-step).
             authenticate.bRealTimePostChallenge = False
-        ElseIf CStr(TextBoxReturn.Text) = "OK,DENIED" Then
+        ElseIf TextBoxReturn.Text = "OK,DENIED" Then
             ' User was denied authentication.
             authenticate.bRealTimePostChallenge = False
         Else

@@ -12,7 +12,6 @@ Partial Public Class Print2DBarCodeDlg
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim szCommandRed As String = Chr(27)
-        Dim szTime As String = System.DateTime.Now
         Dim pos As AxOposPOSPrinter_CCO.AxOPOSPOSPrinter = AxOPOSPOSPrinter1
 
         ' Station 2 is the receipt. 11 starts buffering output as one transaction and 12 prints
@@ -55,7 +54,6 @@ Partial Public Class Print2DBarCodeDlg
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim szCommandRed As String = Chr(27)
-        Dim szTime As String = System.DateTime.Now
         Dim pos As AxOposPOSPrinter_CCO.AxOPOSPOSPrinter = AxOPOSPOSPrinter1
 
         pos.TransactionPrint(2, 11)     'PTR_S_RECEIPT : Control code 

@@ -30,9 +30,6 @@ Public Class PrintMemoryBitmapDlg
                 Dim Digit2 As String
                 Dim TmpString As String
                 Dim Pattern As String
-                Dim sData() As String
-                Dim iDec() As Integer
-                Dim NamesIndex As Integer
 
                 Me.Cursor = Cursors.WaitCursor
                 '
@@ -64,9 +61,7 @@ Public Class PrintMemoryBitmapDlg
                     TmpString = TmpString + Digit1 + Digit2
                 Next
                 ' This closes file number 1, the same number opened above.
-                ReDim iDec(0)
-                iDec(0) = 1
-                FileClose(iDec)
+                FileClose(1)
 
                 ' Nibble conversion is on only while the encoded logo is passed, and is reset
                 ' afterwards so later strings are sent unchanged.

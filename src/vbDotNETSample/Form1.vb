@@ -87,10 +87,9 @@ Public Class Form1
     End Sub
 
     Private Sub chkTalk_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkTalk.CheckedChanged
-        Dim nID As Integer
         If m_bGo = True Then
             If chkTalk.Checked = True Then
-                nID = Cam.StartTransmitAudio
+                Cam.StartTransmitAudio()
             Else
                 Cam.StopTransmitAudio()
             End If
@@ -206,8 +205,7 @@ Public Class Form1
     End Sub
 
     Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
-        Dim retValue As Integer
-        retValue = Cam.SetCameraParameter("System.Info", "ServerName", "Taipei office")
+        Cam.SetCameraParameter("System.Info", "ServerName", "Taipei office")
     End Sub
 
     Private Sub Cam_OnLButtonDblClk(ByVal sender As Object, ByVal e As AxCameraControlLib._ICamControlEvents_OnLButtonDblClkEvent) Handles Cam.OnLButtonDblClk
