@@ -19,29 +19,29 @@ Public Class AsynchronousPrintDlg
 
         'Print data
         Dim esc As String
-        Dim normal, hriTagCenter, hriText, tagDate As String
+        Dim logo, telephone, thanks, dateLine As String
         esc = Chr(27)
         ' Prints bitmap 1, which Load registers with SetBitmap.
-        normal = esc + "|1B" + vbLf + vbLf
-        hriTagCenter = esc + "|rATEL (123)-456-7890" + vbLf + vbLf + vbLf
-        hriText = esc + "|cAThank you for coming to our shop!" + vbLf
-        tagDate = esc + "|cA" + stDate + vbCr + vbLf + vbCr + vbLf
+        logo = esc + "|1B" + vbLf + vbLf
+        telephone = esc + "|rATEL (123)-456-7890" + vbLf + vbLf + vbLf
+        thanks = esc + "|cAThank you for coming to our shop!" + vbLf
+        dateLine = esc + "|cA" + stDate + vbCr + vbLf + vbCr + vbLf
 
         ' TransactionPrint
         AxOPOSPOSPrinter1.TransactionPrint(2, _
            11)
 
-        '  Printing normal data 
-        AxOPOSPOSPrinter1.PrintNormal(2, normal)
+        '  Printing logo data 
+        AxOPOSPOSPrinter1.PrintNormal(2, logo)
 
-        ' Printing hriTagCenter data 
-        AxOPOSPOSPrinter1.PrintNormal(2, hriTagCenter)
+        ' Printing telephone data 
+        AxOPOSPOSPrinter1.PrintNormal(2, telephone)
 
         ' Printing RecLegend
-        AxOPOSPOSPrinter1.PrintNormal(2, hriText)
+        AxOPOSPOSPrinter1.PrintNormal(2, thanks)
 
         ' Printing date
-        AxOPOSPOSPrinter1.PrintNormal(2, tagDate)
+        AxOPOSPOSPrinter1.PrintNormal(2, dateLine)
 
         ' Printing items
         AxOPOSPOSPrinter1.PrintNormal(2, _
@@ -157,7 +157,7 @@ Public Class AsynchronousPrintDlg
     ''' <summary>
     ''' Undo Load in reverse order: disable, release the claim, then close.
     ''' </summary>
-    Private Sub AsynchronousPrintDlg_Closed(ByVal sender As System.Object, ByVal d As System.EventArgs) Handles MyBase.Closed
+    Private Sub AsynchronousPrintDlg_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
 
         AxOPOSPOSPrinter1.DeviceEnabled = False
 
@@ -183,19 +183,19 @@ Public Class AsynchronousPrintDlg
        ByVal e As AxOposPOSPrinter_CCO._IOPOSPOSPrinterEvents_StatusUpdateEventEvent) _
               Handles AxOPOSPOSPrinter1.StatusUpdateEvent
 
-        Dim buttoFlag As Boolean
-        buttoFlag = True
+        Dim buttonFlag As Boolean
+        buttonFlag = True
 
         ' Only statuses 11 and 24 disable printing; every other status update, including one that
         ' clears a condition, re-enables the button.
         Select Case e.data
             Case 11, _
                  24
-                buttoFlag = False
+                buttonFlag = False
             Case Else
         End Select
 
-        Button1.Enabled = buttoFlag
+        Button1.Enabled = buttonFlag
 
     End Sub
 

@@ -11,7 +11,7 @@ Partial Public Class Print2DBarCodeDlg
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim szCommandRed As String = Chr(27)
+        Dim szCommandEsc As String = Chr(27)
         Dim pos As AxOposPOSPrinter_CCO.AxOPOSPOSPrinter = AxOPOSPOSPrinter1
 
         ' Station 2 is the receipt. 11 starts buffering output as one transaction and 12 prints
@@ -39,7 +39,7 @@ Partial Public Class Print2DBarCodeDlg
         ' ESC followed by |fP tells the printer to feed and cut the paper.
         If pos.CapRecPapercut = True Then
             'Paper cut
-            pos.PrintNormal(2, szCommandRed + "|fP")
+            pos.PrintNormal(2, szCommandEsc + "|fP")
         Else
             'No paper cut : Must feed line for not printing next page
             pos.PrintNormal(2, vbCrLf + vbCrLf + vbCrLf + vbCrLf + vbCrLf)
@@ -53,7 +53,7 @@ Partial Public Class Print2DBarCodeDlg
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Dim szCommandRed As String = Chr(27)
+        Dim szCommandEsc As String = Chr(27)
         Dim pos As AxOposPOSPrinter_CCO.AxOPOSPOSPrinter = AxOPOSPOSPrinter1
 
         pos.TransactionPrint(2, 11)     'PTR_S_RECEIPT : Control code 
@@ -73,7 +73,7 @@ Partial Public Class Print2DBarCodeDlg
 
         If pos.CapRecPapercut = True Then
             'Paper cut
-            pos.PrintNormal(2, szCommandRed + "|fP")
+            pos.PrintNormal(2, szCommandEsc + "|fP")
         Else
             'No paper cut : Must feed line for not printing next page
             pos.PrintNormal(2, vbCrLf + vbCrLf + vbCrLf + vbCrLf + vbCrLf)

@@ -154,10 +154,10 @@ Public Class PrintBitmapDlg
         fp = ShowFileOpenDialog()
         If fp.Length <> 0 Then
             Try
-                Dim ImgToStr As New ImageConverter
+                Dim ImgToBytes As New ImageConverter
                 Dim i As Image = Image.FromFile(fp)
 
-                Dim b As Byte() = CType(ImgToStr.ConvertTo(i, GetType(Byte())), Byte())
+                Dim b As Byte() = CType(ImgToBytes.ConvertTo(i, GetType(Byte())), Byte())
                 i.Dispose()
 
                 Dim s As New System.Text.StringBuilder()

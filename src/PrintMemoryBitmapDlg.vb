@@ -15,9 +15,9 @@ Public Class PrintMemoryBitmapDlg
         Dim iByte As Integer
         Dim byteData As Byte
         Dim iCounter As Integer
-        Dim iDate As String
+        Dim sDate As String
 
-        iDate = CStr(Now)
+        sDate = CStr(Now)
         With AxOPOSPOSPrinter
             .TransactionPrint(PTR_S_RECEIPT, PTR_TP_TRANSACTION)
             ' Layouts exist only for 42- and 33-column receipts. Other widths just cut or feed.
@@ -28,12 +28,12 @@ Public Class PrintMemoryBitmapDlg
                 End If
                 Dim Digit1 As String
                 Dim Digit2 As String
-                Dim TmpString As String
+                Dim LogoData As String
                 Dim Pattern As String
 
                 Me.Cursor = Cursors.WaitCursor
                 '
-                TmpString = ""
+                LogoData = ""
                 Digit1 = ""
                 Digit2 = ""
 
@@ -58,7 +58,7 @@ Public Class PrintMemoryBitmapDlg
                     '
                     Digit2 = Pattern.Substring(1, 1)
                     Digit2 = Chr(48 + Val("&H" + Digit2))
-                    TmpString = TmpString + Digit1 + Digit2
+                    LogoData = LogoData + Digit1 + Digit2
                 Next
                 ' This closes file number 1, the same number opened above.
                 FileClose(1)
@@ -67,12 +67,12 @@ Public Class PrintMemoryBitmapDlg
                 ' afterwards so later strings are sent unchanged.
                 .BinaryConversion = 1
                 '
-                .PrintMemoryBitmap(PTR_S_RECEIPT, TmpString, 1, PTR_BM_ASIS, PTR_BM_CENTER)
+                .PrintMemoryBitmap(PTR_S_RECEIPT, LogoData, 1, PTR_BM_ASIS, PTR_BM_CENTER)
                 If .ResultCode <> 0 Then
                     MsgBox("Cannot use PrintMemoryBitmap function.=" & .ResultCode, MsgBoxStyle.Exclamation)
                 End If
                 ' The second copy is scaled to half the receipt line width.
-                .PrintMemoryBitmap(PTR_S_RECEIPT, TmpString, 1, .RecLineWidth / 2, PTR_BM_CENTER)
+                .PrintMemoryBitmap(PTR_S_RECEIPT, LogoData, 1, .RecLineWidth / 2, PTR_BM_CENTER)
                 If .ResultCode <> 0 Then
                     MsgBox("Cannot use PrintMemoryBitmap function.=" & .ResultCode, MsgBoxStyle.Exclamation)
                 End If
@@ -85,7 +85,7 @@ Public Class PrintMemoryBitmapDlg
 
                 .PrintNormal(PTR_S_RECEIPT, (ESC + "|cAThank you for coming to our shop!" & vbCrLf))
 
-                .PrintNormal(PTR_S_RECEIPT, (ESC + "|cA" & iDate & vbCrLf & vbCrLf))
+                .PrintNormal(PTR_S_RECEIPT, (ESC + "|cA" & sDate & vbCrLf & vbCrLf))
 
                 .PrintNormal(PTR_S_RECEIPT, ("Chicken                    $10.00" & vbCrLf))
                 .PrintNormal(PTR_S_RECEIPT, ("Hamburger                  $20.00" & vbCrLf))

@@ -52,7 +52,7 @@ Partial Public Class PrintNVLogo
             Dim NVDataNum As String = Chr(cboNum.SelectedIndex + 1)
             ' Quality is sent as a digit from "0" to "3". Its meaning depends on the order of the
             ' cboQuality items.
-            Dim iQuality As String = CStr(cboQuality.SelectedIndex)
+            Dim sQuality As String = CStr(cboQuality.SelectedIndex)
             Dim ESCcode As String = Chr(27) ' ESC code
 
             ' Print text
@@ -64,7 +64,7 @@ Partial Public Class PrintNVLogo
             posprinter.TransactionPrint(CurrentStation, PrinterTransactionControl.Transaction)
             ' For example, logo 3 at Double High sends Chr(28) "p" Chr(3) "2" followed by a line
             ' feed.
-            posprinter.PrintNormal(CurrentStation, dc + NVDataFunctionCode + NVDataNum + iQuality + Chr(10))
+            posprinter.PrintNormal(CurrentStation, dc + NVDataFunctionCode + NVDataNum + sQuality + Chr(10))
             posprinter.PrintNormal(CurrentStation, [sTop])
             posprinter.PrintNormal(CurrentStation, sEnd)
             posprinter.PrintNormal(CurrentStation, sDate)

@@ -7,23 +7,23 @@ Public Class TransactionPrintDlg
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim CommandESC As String
-        Dim receipt As String
-        Dim check As String
-        Dim printn As String
+        Dim telephone As String
+        Dim thanks As String
+        Dim dateLine As String
         ' Formatted with the current culture, so its length varies; it is printed centred.
         Dim date1 As String = System.DateTime.Now
 
         CommandESC = Chr(27)
-        receipt = CommandESC & "|rATEL (123)-456-7890" & vbLf & vbLf & vbLf
-        check = CommandESC & "|cAThank you for coming to our shop!" & vbLf
-        printn = CommandESC & "|cA" & date1 & vbCrLf & vbCrLf
+        telephone = CommandESC & "|rATEL (123)-456-7890" & vbLf & vbLf & vbLf
+        thanks = CommandESC & "|cAThank you for coming to our shop!" & vbLf
+        dateLine = CommandESC & "|cA" & date1 & vbCrLf & vbCrLf
 
         ' In TransactionPrint :Output rec data
         AxOPOSPOSPrinter1.TransactionPrint(OPOS_xPrinter_Const.PTR_S_RECEIPT, OPOS_xPrinter_Const.PTR_TP_TRANSACTION)
         ' Output from here until TransactionPrint with PTR_TP_NORMAL is buffered, not printed.
-        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, receipt)
-        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, check)
-        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, printn)
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, telephone)
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, thanks)
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, dateLine)
 
         ' Lines are padded for 42 columns, and RecLineChars is never checked here. Totals are
         ' fixed text: the items sum to 150, 5% tax is 7.50, the total is 157.50, and the change
