@@ -28,55 +28,55 @@ Public Class AsynchronousPrintDlg
         dateLine = esc + "|cA" + stDate + vbCr + vbLf + vbCr + vbLf
 
         ' TransactionPrint
-        AxOPOSPOSPrinter1.TransactionPrint(2, _
-           11)
+        AxOPOSPOSPrinter1.TransactionPrint(PTR_S_RECEIPT, _
+           PTR_TP_TRANSACTION)
 
         '  Printing logo data 
-        AxOPOSPOSPrinter1.PrintNormal(2, logo)
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, logo)
 
         ' Printing telephone data 
-        AxOPOSPOSPrinter1.PrintNormal(2, telephone)
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, telephone)
 
         ' Printing RecLegend
-        AxOPOSPOSPrinter1.PrintNormal(2, thanks)
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, thanks)
 
         ' Printing date
-        AxOPOSPOSPrinter1.PrintNormal(2, dateLine)
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, dateLine)
 
         ' Printing items
-        AxOPOSPOSPrinter1.PrintNormal(2, _
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, _
            "Chicken                             $10.00" + vbCr + vbLf)
-        AxOPOSPOSPrinter1.PrintNormal(2, _
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, _
            "Hamburger                           $20.00" + vbCr + vbLf)
-        AxOPOSPOSPrinter1.PrintNormal(2, _
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, _
            "Pizza                               $30.00" + vbCr + vbLf)
-        AxOPOSPOSPrinter1.PrintNormal(2, _
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, _
            "Lemons                              $40.00" + vbCr + vbLf)
-        AxOPOSPOSPrinter1.PrintNormal(2, _
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, _
            "Drink                               $50.00" + vbCr + vbLf + vbCr + vbLf)
 
         ' Printing price total
-        AxOPOSPOSPrinter1.PrintNormal(2, _
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, _
            "Excluded tax                       $150.00" + vbCr + vbLf)
         ' Tax is 5% of the $150.00 subtotal (10+20+30+40+50), giving $7.50 and a $157.50 total.
         ' The total line is about half as long as the others because it prints double-wide.
-        AxOPOSPOSPrinter1.PrintNormal(2, _
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, _
            esc + "|uCTax(5%)                              $7.50" + vbCr + vbLf)
 
         ' Printing Bold Price total
-        AxOPOSPOSPrinter1.PrintNormal(2, _
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, _
            esc + "|bC" + esc + "|2CTotal         $157.50" + vbCr + vbLf + vbCr + vbLf)
 
         ' Printing Payment and Change
-        AxOPOSPOSPrinter1.PrintNormal(2, _
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, _
            "Payment                            $200.00" + vbCr + vbLf)
         ' Change is $200.00 - $157.50 = $42.50. All amounts are fixed text, so a price change
         ' means updating the subtotal, tax, total and change by hand.
-        AxOPOSPOSPrinter1.PrintNormal(2, _
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, _
            "Change                              $42.50" + vbCr + vbLf + vbCr + vbLf)
 
         ' Print barcode
-        AxOPOSPOSPrinter1.PrintBarCode(2, _
+        AxOPOSPOSPrinter1.PrintBarCode(PTR_S_RECEIPT, _
            "012345678901", _
            108, _
            40, _
@@ -85,11 +85,11 @@ Public Class AsynchronousPrintDlg
            -13)
 
         ' Feed and cut paper.
-        AxOPOSPOSPrinter1.PrintNormal(2, esc + "|fP")
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, esc + "|fP")
 
         ' PrintEnd
-        AxOPOSPOSPrinter1.TransactionPrint(2, _
-           12)
+        AxOPOSPOSPrinter1.TransactionPrint(PTR_S_RECEIPT, _
+           PTR_TP_NORMAL)
 
         ' In asynchronous mode this code only tells whether the transaction was accepted; printing
         ' failures arrive later through ErrorEvent. On rejection, ClearOutput drops the buffered
@@ -136,10 +136,10 @@ Public Class AsynchronousPrintDlg
 
 
             AxOPOSPOSPrinter1.SetBitmap(1, _
-               2, _
+               PTR_S_RECEIPT, _
                ".\\Logo.bmp", _
-               -11, _
-               -2)
+               PTR_BM_ASIS, _
+               PTR_BM_CENTER)
 
         Catch ex As Exception
             ' Any setup exception leaves printing disabled, even if the device was already opened

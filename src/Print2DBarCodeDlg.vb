@@ -14,38 +14,38 @@ Partial Public Class Print2DBarCodeDlg
         Dim szCommandEsc As String = Chr(27)
         Dim pos As AxOposPOSPrinter_CCO.AxOPOSPOSPrinter = AxOPOSPOSPrinter1
 
-        ' Station 2 is the receipt. 11 starts buffering output as one transaction and 12 prints
+        ' PTR_TP_TRANSACTION starts buffering output as one transaction and PTR_TP_NORMAL prints
         ' it, so errors from the calls in between show up at that final call.
-        pos.TransactionPrint(2, 11)     'PTR_S_RECEIPT : Control code 
+        pos.TransactionPrint(PTR_S_RECEIPT, PTR_TP_TRANSACTION)     'PTR_S_RECEIPT : Control code 
         ' Barcodes are printed only at a 42-column receipt width; otherwise the transaction holds
         ' just the cut or feed.
         If pos.RecLineChars = 42 Then
             'FONT-B.
-            pos.PrintNormal(2, "PDF417 Column=8, Cell Width=2" + vbCrLf)
+            pos.PrintNormal(PTR_S_RECEIPT, "PDF417 Column=8, Cell Width=2" + vbCrLf)
             ' Symbology 201 is PDF417, -2 centers the code and -11 prints no readable text; the
             ' two numbers before them are the column count and cell width named in the caption.
-            pos.PrintBarCode(2, "0123456789", 201, 8, 2, -2, -11)
+            pos.PrintBarCode(PTR_S_RECEIPT, "0123456789", 201, 8, 2, -2, -11)
 
-            pos.PrintNormal(2, "PDF417 Column=8, Cell Width = 3" + vbCrLf)
-            pos.PrintBarCode(2, "0123456789", 201, 8, 3, -2, -11)
+            pos.PrintNormal(PTR_S_RECEIPT, "PDF417 Column=8, Cell Width = 3" + vbCrLf)
+            pos.PrintBarCode(PTR_S_RECEIPT, "0123456789", 201, 8, 3, -2, -11)
 
-            pos.PrintNormal(2, "PDF417 Column=4, Cell Width = 2" + vbCrLf)
-            pos.PrintBarCode(2, "0123456789", 201, 4, 2, -2, -11)
+            pos.PrintNormal(PTR_S_RECEIPT, "PDF417 Column=4, Cell Width = 2" + vbCrLf)
+            pos.PrintBarCode(PTR_S_RECEIPT, "0123456789", 201, 4, 2, -2, -11)
 
-            pos.PrintNormal(2, "PDF417 Column=4, Cell Width = 3" + vbCrLf)
-            pos.PrintBarCode(2, "0123456789", 201, 4, 3, -2, -11)
+            pos.PrintNormal(PTR_S_RECEIPT, "PDF417 Column=4, Cell Width = 3" + vbCrLf)
+            pos.PrintBarCode(PTR_S_RECEIPT, "0123456789", 201, 4, 3, -2, -11)
         End If
 
         ' ESC followed by |fP tells the printer to feed and cut the paper.
         If pos.CapRecPapercut = True Then
             'Paper cut
-            pos.PrintNormal(2, szCommandEsc + "|fP")
+            pos.PrintNormal(PTR_S_RECEIPT, szCommandEsc + "|fP")
         Else
             'No paper cut : Must feed line for not printing next page
-            pos.PrintNormal(2, vbCrLf + vbCrLf + vbCrLf + vbCrLf + vbCrLf)
+            pos.PrintNormal(PTR_S_RECEIPT, vbCrLf + vbCrLf + vbCrLf + vbCrLf + vbCrLf)
         End If
 
-        pos.TransactionPrint(2, 12)     'PTR_S_RECEIPT : Control code 
+        pos.TransactionPrint(PTR_S_RECEIPT, PTR_TP_NORMAL)     'PTR_S_RECEIPT : Control code 
         If pos.ResultCode <> 0 Then
             MsgBox("POS Printer can't use.")
             pos.ClearOutput()
@@ -56,30 +56,30 @@ Partial Public Class Print2DBarCodeDlg
         Dim szCommandEsc As String = Chr(27)
         Dim pos As AxOposPOSPrinter_CCO.AxOPOSPOSPrinter = AxOPOSPOSPrinter1
 
-        pos.TransactionPrint(2, 11)     'PTR_S_RECEIPT : Control code 
+        pos.TransactionPrint(PTR_S_RECEIPT, PTR_TP_TRANSACTION)     'PTR_S_RECEIPT : Control code 
         If pos.RecLineChars = 42 Then
 
-            pos.PrintNormal(2, "QRCODE Cell Width=3" + vbCrLf)
+            pos.PrintNormal(PTR_S_RECEIPT, "QRCODE Cell Width=3" + vbCrLf)
             ' Symbology 204 is QR Code; the fifth argument is the cell width named in the caption.
-            pos.PrintBarCode(2, "QRCode Test Left Alignment", 204, 0, 3, -1, -11)
+            pos.PrintBarCode(PTR_S_RECEIPT, "QRCode Test Left Alignment", 204, 0, 3, -1, -11)
 
-            pos.PrintNormal(2, "QRCODE Cell Width=4" + vbCrLf)
-            pos.PrintBarCode(2, "QRCode Test Center Alignment", 204, 0, 4, -2, -11)
+            pos.PrintNormal(PTR_S_RECEIPT, "QRCODE Cell Width=4" + vbCrLf)
+            pos.PrintBarCode(PTR_S_RECEIPT, "QRCode Test Center Alignment", 204, 0, 4, -2, -11)
 
-            pos.PrintNormal(2, "QRCODE Cell Width=5" + vbCrLf)
-            pos.PrintBarCode(2, "QRCode Test Right Alignment", 204, 0, 5, -3, -11)
+            pos.PrintNormal(PTR_S_RECEIPT, "QRCODE Cell Width=5" + vbCrLf)
+            pos.PrintBarCode(PTR_S_RECEIPT, "QRCode Test Right Alignment", 204, 0, 5, -3, -11)
 
         End If
 
         If pos.CapRecPapercut = True Then
             'Paper cut
-            pos.PrintNormal(2, szCommandEsc + "|fP")
+            pos.PrintNormal(PTR_S_RECEIPT, szCommandEsc + "|fP")
         Else
             'No paper cut : Must feed line for not printing next page
-            pos.PrintNormal(2, vbCrLf + vbCrLf + vbCrLf + vbCrLf + vbCrLf)
+            pos.PrintNormal(PTR_S_RECEIPT, vbCrLf + vbCrLf + vbCrLf + vbCrLf + vbCrLf)
         End If
 
-        pos.TransactionPrint(2, 12)     'PTR_S_RECEIPT : Control code 
+        pos.TransactionPrint(PTR_S_RECEIPT, PTR_TP_NORMAL)     'PTR_S_RECEIPT : Control code 
         If pos.ResultCode <> 0 Then
             MsgBox("POS Printer can't use.")
             pos.ClearOutput()
@@ -109,8 +109,8 @@ Partial Public Class Print2DBarCodeDlg
             AxOPOSPOSPrinter1.DeviceEnabled = True
             AxOPOSPOSPrinter1.RecLetterQuality = True
             ' Stores Logo.bmp, found relative to the working directory, as receipt bitmap 1,
-            ' printed at its own size (-11) and centered (-2).
-            AxOPOSPOSPrinter1.SetBitmap(1, 2, ".\\Logo.bmp", -11, -2)
+            ' printed at its own size and centered.
+            AxOPOSPOSPrinter1.SetBitmap(1, PTR_S_RECEIPT, ".\\Logo.bmp", PTR_BM_ASIS, PTR_BM_CENTER)
         Catch ex As Exception
             Button1.Enabled = False
             Button2.Enabled = False

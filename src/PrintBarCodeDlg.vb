@@ -9,8 +9,8 @@ Public Class PrintBarCodeDlg
     End Sub
 
     ''' <summary>
-    ''' Every call goes to the receipt station (2) inside one transaction, so the output is held
-    ''' until the closing TransactionPrint(2, 12).
+    ''' Every call goes to the receipt station inside one transaction, so the output is held
+    ''' until the closing TransactionPrint(PTR_S_RECEIPT, PTR_TP_NORMAL).
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
@@ -19,67 +19,67 @@ Public Class PrintBarCodeDlg
         Dim strKey As String = Chr(27)
 
         ' starting to print
-        AxOPOSPOSPrinter1.TransactionPrint(2, 11)
+        AxOPOSPOSPrinter1.TransactionPrint(PTR_S_RECEIPT, PTR_TP_TRANSACTION)
         'PTR_S_RECEIPT was set with value '2' , PTR_TP_TRANSACTION was set with value '11'
 
         ' print BarCode of CODE39 standard
-        AxOPOSPOSPrinter1.PrintNormal(2, "Code 39" & vbCrLf)
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, "Code 39" & vbCrLf)
         ' The width is the whole receipt line width, and the bar code is centered within it.
-        AxOPOSPOSPrinter1.PrintBarCode(2, "012378901", 108, 40, AxOPOSPOSPrinter1.RecLineWidth, -2, -13)
+        AxOPOSPOSPrinter1.PrintBarCode(PTR_S_RECEIPT, "012378901", 108, 40, AxOPOSPOSPrinter1.RecLineWidth, -2, -13)
         'PTR_S_RECEIPT was set with value '2' , PTR_BCS_Code39 was set with 'Code 39'
         'PTR_BC_CENTER was set with value '-2' , PTR_BC_TEXT_BELOW was set with 'Below'
 
         ' print BarCode of CODE93 standard
-        AxOPOSPOSPrinter1.PrintNormal(2, "Code93" & vbCrLf)
-        AxOPOSPOSPrinter1.PrintBarCode(2, "0123765", 109, 40, AxOPOSPOSPrinter1.RecLineWidth, -2, -13)
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, "Code93" & vbCrLf)
+        AxOPOSPOSPrinter1.PrintBarCode(PTR_S_RECEIPT, "0123765", 109, 40, AxOPOSPOSPrinter1.RecLineWidth, -2, -13)
         'PTR_S_RECEIPT was set with value '2' , PTR_BCS_Code93 was set with 'Code 93'
         'PTR_BC_CENTER was set with value '-2' , PTR_BC_TEXT_BELOW was set with 'Below'
 
         ' print BarCode of ITF standard
-        AxOPOSPOSPrinter1.PrintNormal(2, "Interleaved 2of5" & vbCrLf)
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, "Interleaved 2of5" & vbCrLf)
         ' ITF encodes digits in pairs, so the data needs an even digit count; "098721" has 6.
-        AxOPOSPOSPrinter1.PrintBarCode(2, "098721", 106, 40, AxOPOSPOSPrinter1.RecLineWidth, -2, -13)
+        AxOPOSPOSPrinter1.PrintBarCode(PTR_S_RECEIPT, "098721", 106, 40, AxOPOSPOSPrinter1.RecLineWidth, -2, -13)
         'PTR_S_RECEIPT was set with value '2' , PTR_BCS_ITF was set with 'ITF'
         'PTR_BC_CENTER was set with value '-2' , PTR_BC_TEXT_BELOW was set with 'Below'
 
         ' print BarCode of Code 128-A standard
-        AxOPOSPOSPrinter1.PrintNormal(2, "Code 128 A-Type" & vbCrLf)
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, "Code 128 A-Type" & vbCrLf)
         ' The leading "{A" selects the Code 128 code set named in the caption; "{B" and "{C" below
         ' do the same for sets B and C.
-        AxOPOSPOSPrinter1.PrintBarCode(2, "{ACODE 128", 110, 40, AxOPOSPOSPrinter1.RecLineWidth, -2, -13)
+        AxOPOSPOSPrinter1.PrintBarCode(PTR_S_RECEIPT, "{ACODE 128", 110, 40, AxOPOSPOSPrinter1.RecLineWidth, -2, -13)
         'PTR_S_RECEIPT was set with value '2' , PTR_BCS_Code128 was set with 'Code 128'
         'PTR_BC_CENTER was set with value '-2' , PTR_BC_TEXT_BELOW was set with 'Below'
 
         ' print BarCode of Code 128-B standard
-        AxOPOSPOSPrinter1.PrintNormal(2, "Code 128 B-Type" & vbCrLf)
-        AxOPOSPOSPrinter1.PrintBarCode(2, "{BCode 128", 110, 40, AxOPOSPOSPrinter1.RecLineWidth, -2, -13)
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, "Code 128 B-Type" & vbCrLf)
+        AxOPOSPOSPrinter1.PrintBarCode(PTR_S_RECEIPT, "{BCode 128", 110, 40, AxOPOSPOSPrinter1.RecLineWidth, -2, -13)
         'PTR_S_RECEIPT was set with value '2' , PTR_BCS_Code128 was set with 'Code 128'
         'PTR_BC_CENTER was set with value '-2' , PTR_BC_TEXT_BELOW was set with 'Below'
 
         ' print BarCode of Code 128-C standard
-        AxOPOSPOSPrinter1.PrintNormal(2, "Code 128 C-Type" & vbCrLf)
-        AxOPOSPOSPrinter1.PrintBarCode(2, "{C123456", 110, 40, AxOPOSPOSPrinter1.RecLineWidth, -2, -13)
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, "Code 128 C-Type" & vbCrLf)
+        AxOPOSPOSPrinter1.PrintBarCode(PTR_S_RECEIPT, "{C123456", 110, 40, AxOPOSPOSPrinter1.RecLineWidth, -2, -13)
         'PTR_S_RECEIPT was set with value '2' , PTR_BCS_Code128 was set with 'Code 128'
         'PTR_BC_CENTER was set with value '-2' , PTR_BC_TEXT_BELOW was set with 'Below'
 
         ' print BarCode of CODABAR standard
-        AxOPOSPOSPrinter1.PrintNormal(2, "Codabar" & vbCrLf)
-        AxOPOSPOSPrinter1.PrintBarCode(2, "A102456A", 107, 40, AxOPOSPOSPrinter1.RecLineWidth, -2, -13)
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, "Codabar" & vbCrLf)
+        AxOPOSPOSPrinter1.PrintBarCode(PTR_S_RECEIPT, "A102456A", 107, 40, AxOPOSPOSPrinter1.RecLineWidth, -2, -13)
         'PTR_S_RECEIPT was set with value '2' , PTR_BCS_Codabar was set with 'Codabar'
         'PTR_BC_CENTER was set with value '-2' , PTR_BC_TEXT_BELOW was set with 'Below'
 
         ' print BarCode of CODABAR standard
-        AxOPOSPOSPrinter1.PrintNormal(2, "Codabar" & vbCrLf)
-        AxOPOSPOSPrinter1.PrintBarCode(2, "A102456A", 107, 40, AxOPOSPOSPrinter1.RecLineWidth, -2, -13)
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, "Codabar" & vbCrLf)
+        AxOPOSPOSPrinter1.PrintBarCode(PTR_S_RECEIPT, "A102456A", 107, 40, AxOPOSPOSPrinter1.RecLineWidth, -2, -13)
         'PTR_S_RECEIPT was set with value '2' , PTR_BCS_Codabar was set with 'Codabar'
         'PTR_BC_CENTER was set with value '-2' , PTR_BC_TEXT_BELOW was set with 'Below'
 
         'rollpaper cut
-        AxOPOSPOSPrinter1.PrintNormal(2, strKey & "|fP")
+        AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, strKey & "|fP")
         'PTR_S_RECEIPT was set with value '2'
 
         ' finishing to print
-        AxOPOSPOSPrinter1.TransactionPrint(2, 12)
+        AxOPOSPOSPrinter1.TransactionPrint(PTR_S_RECEIPT, PTR_TP_NORMAL)
         'PTR_S_RECEIPT was set with value '2' , PTR_TP_NORMAL was set with value '12'
 
         If AxOPOSPOSPrinter1.ResultCode <> 0 Then

@@ -93,22 +93,22 @@ Public Class PrintBitmapDlg
                 AxOPOSPOSPrinter1.RecLetterQuality = True
                 ' Stores the file as bitmap 1 for the receipt station before the transaction
                 ' starts. Nothing is printed until input_string is sent.
-                AxOPOSPOSPrinter1.SetBitmap(1, 2, fp, -11, -2)
+                AxOPOSPOSPrinter1.SetBitmap(1, PTR_S_RECEIPT, fp, PTR_BM_ASIS, PTR_BM_CENTER)
                 'If failed, the SetBitmap method returns the value except for '0'.
                 'PTR_S_RECEIPT was set with value '2' , PTR_BM_ASIS was set with value '-11'
                 'PTR_BM_CENTER was set with value '-2'
 
-                AxOPOSPOSPrinter1.TransactionPrint(2, 11)
+                AxOPOSPOSPrinter1.TransactionPrint(PTR_S_RECEIPT, PTR_TP_TRANSACTION)
                 'PTR_S_RECEIPT was set with value '2' , PTR_TP_TRANSACTION was set with value '11'
-                AxOPOSPOSPrinter1.PrintNormal(2, "SetBitmap Method" & vbCrLf)
+                AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, "SetBitmap Method" & vbCrLf)
                 'PTR_S_RECEIPT was set with value '2'
-                AxOPOSPOSPrinter1.PrintNormal(2, input_string)
+                AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, input_string)
                 'PTR_S_RECEIPT was set with value '2'
 
                 'rollpaper cut
-                AxOPOSPOSPrinter1.PrintNormal(2, strKey & "|fP")
+                AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, strKey & "|fP")
                 'PTR_S_RECEIPT was set with value '2'
-                AxOPOSPOSPrinter1.TransactionPrint(2, 12)
+                AxOPOSPOSPrinter1.TransactionPrint(PTR_S_RECEIPT, PTR_TP_NORMAL)
                 'PTR_S_RECEIPT was set with value '2' , PTR_TP_NORMAL was set with value '12'
             Catch ex As Exception
                 MessageBox.Show("POS Printer can't use", "SetBitmap Print", MessageBoxButtons.OK)
@@ -126,19 +126,19 @@ Public Class PrintBitmapDlg
         If fp.Length <> 0 Then
             Try
                 AxOPOSPOSPrinter1.RecLetterQuality = True
-                AxOPOSPOSPrinter1.TransactionPrint(2, 11)
+                AxOPOSPOSPrinter1.TransactionPrint(PTR_S_RECEIPT, PTR_TP_TRANSACTION)
                 'PTR_S_RECEIPT was set with value '2' , PTR_TP_TRANSACTION was set with value '11'
-                AxOPOSPOSPrinter1.PrintNormal(2, "PrintBitmap Method" & vbCrLf)
+                AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, "PrintBitmap Method" & vbCrLf)
                 'PTR_S_RECEIPT was set with value '2'
-                AxOPOSPOSPrinter1.PrintBitmap(2, fp, -11, -2)
+                AxOPOSPOSPrinter1.PrintBitmap(PTR_S_RECEIPT, fp, PTR_BM_ASIS, PTR_BM_CENTER)
                 'If failed, the printbitmap method return the value except for '0'.
                 'PTR_S_RECEIPT was set with value '2' , PTR_BM_ASIS was set with value '-11'
                 'PTR_BM_CENTER was set with value '-2'
 
                 'rollpaper cut
-                AxOPOSPOSPrinter1.PrintNormal(2, strKey & "|fP")
+                AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, strKey & "|fP")
                 'PTR_S_RECEIPT was set with value '2'
-                AxOPOSPOSPrinter1.TransactionPrint(2, 12)
+                AxOPOSPOSPrinter1.TransactionPrint(PTR_S_RECEIPT, PTR_TP_NORMAL)
                 'PTR_S_RECEIPT was set with value '2' , PTR_TP_NORMAL was set with value '12'
             Catch ex As Exception
                 MessageBox.Show("POS Printer can't use", "PrintBitmap Print", MessageBoxButtons.OK)
@@ -174,17 +174,17 @@ Public Class PrintBitmapDlg
                 ' set back to 0 right after it, before the cut and the end of the transaction.
                 AxOPOSPOSPrinter1.RecLetterQuality = True
                 'Starting to print
-                AxOPOSPOSPrinter1.TransactionPrint(2, 11)
+                AxOPOSPOSPrinter1.TransactionPrint(PTR_S_RECEIPT, PTR_TP_TRANSACTION)
                 'If failed, the TransactionPrint method, return the value except for '0', is returned.
                 'PTR_S_RECEIPT was set with value '2' , PTR_TP_TRANSACTION was set with value '11'
 
-                AxOPOSPOSPrinter1.PrintNormal(2, "PrintMemoryBitmap Method" & vbLf + vbLf)
+                AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, "PrintMemoryBitmap Method" & vbLf + vbLf)
                 'PTR_S_RECEIPT was set with value '2'
                 AxOPOSPOSPrinter1.BinaryConversion = 2
                 'OPOS_BC_DECIMAL was set with value '2'
 
                 'If failed, the PrintMemoryBitmap method, return the value except for '0', is returned.
-                If AxOPOSPOSPrinter1.PrintMemoryBitmap(2, data, 1, -11, -2) <> 0 Then
+                If AxOPOSPOSPrinter1.PrintMemoryBitmap(PTR_S_RECEIPT, data, 1, PTR_BM_ASIS, PTR_BM_CENTER) <> 0 Then
                     ' A failure here is only reported. The cut and the closing TransactionPrint
                     ' still run.
                     MessageBox.Show("Failed to use PrintMemoryBitmap method", "ERROR", MessageBoxButtons.OK)
@@ -195,11 +195,11 @@ Public Class PrintBitmapDlg
                 AxOPOSPOSPrinter1.BinaryConversion = 0
                 'OPOS_BC_NONE was set with value '0'
 
-                AxOPOSPOSPrinter1.PrintNormal(2, strKey & "|fP")
+                AxOPOSPOSPrinter1.PrintNormal(PTR_S_RECEIPT, strKey & "|fP")
                 'PTR_S_RECEIPT was set with value '2'
 
                 'finish to print
-                AxOPOSPOSPrinter1.TransactionPrint(2, 12)
+                AxOPOSPOSPrinter1.TransactionPrint(PTR_S_RECEIPT, PTR_TP_NORMAL)
                 'PTR_S_RECEIPT was set with value '2' , PTR_TP_NORMAL was set with value '12'
             Catch ex As Exception
                 MessageBox.Show("POS Printer can't use", "PrintMemoryBitmap Print", MessageBoxButtons.OK)
